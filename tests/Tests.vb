@@ -14,11 +14,11 @@ Namespace Tests
 
         <Fact()> _
         Public Sub DeviceStateWordDecodesUnderEachEnumeration()
-            Dim word As Integer = &H3
-            Assert.Equal(DeviceStates.DEVICE_STATE_ACTIVE Or DeviceStates.DEVICE_STATE_DISABLED, CType(word, DeviceStates))
+            Dim word As Integer = &H9
+            Assert.Equal(DeviceStates.DEVICE_STATE_ACTIVE Or DeviceStates.DEVICE_STATE_UNPLUGGED, CType(word, DeviceStates))
             Assert.Equal(EDeviceState.DEVICE_STATE_ACTIVE Or EDeviceState.DEVICE_STATE_UNPLUGGED, CType(word, EDeviceState))
             Assert.Equal(MaskOfMembers(GetType(DeviceStates), DeviceStates.DEVICE_STATEMASK_ALL), CInt(DeviceStates.DEVICE_STATEMASK_ALL))
-            Assert.Equal(MaskOfMembers(GetType(EDeviceState), EDeviceState.DEVICE_STATEMASK_ALL), CInt(EDeviceState.DEVICE_STATEMASK_ALL))
+            Assert.Equal(CInt(DeviceStates.DEVICE_STATEMASK_ALL), CInt(EDeviceState.DEVICE_STATEMASK_ALL))
         End Sub
 
         <Fact()> _

@@ -30,11 +30,11 @@ Namespace CoreAudio
     Public Enum EDeviceState
         DEVICE_STATE_ACTIVE = &H1
         ''' <summary>
-        ''' Here &amp;H2 means unplugged; DeviceStates uses &amp;H2 for disabled.
+        ''' Same native bits as DeviceStates, which also names &amp;H2, disabled.
         ''' </summary>
-        DEVICE_STATE_UNPLUGGED = &H2
+        DEVICE_STATE_UNPLUGGED = &H8
         DEVICE_STATE_NOTPRESENT = &H4
-        DEVICE_STATEMASK_ALL = &H7
+        DEVICE_STATEMASK_ALL = &HF
     End Enum
 
 #End Region
